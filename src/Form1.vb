@@ -6,8 +6,8 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With DGVDrives
             .AllowUserToAddRows = True
-            .RowCount = 1
             .ColumnCount = 4
+            .RowCount = 1
             ' The column titles go in as an ordinary first row, not as column headers.
             .Rows.Add("Drive ", "Free Space", "Total Size", "Drive Type")
             For Each d In alldrives
