@@ -74,11 +74,12 @@ Public Class Form1
     End Function
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim fbd As New FolderBrowserDialog
+        Using fbd As New FolderBrowserDialog
 
-        If fbd.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            TxtInstDir.Text = fbd.SelectedPath
-        End If
+            If fbd.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                TxtInstDir.Text = fbd.SelectedPath
+            End If
+        End Using
 
     End Sub
 
@@ -113,7 +114,7 @@ Public Class Form1
                         ln = Replace(ln, "PG", TxtInstDir.Text.Trim)
 
                     ElseIf ln.Contains("SAPWD") Then
-                        ln = Replace(ln, "ABC", "..")
+                        ln = Replace(ln, "ABC", InputBox("Password for the sa account"))
 
                     End If
 

@@ -55,29 +55,34 @@ Public Class Form1Tests
         User("mousemove " & Middle("TxtInstDir") & " click 1")
     End Sub
 
-    ' Clicks a button whose handler opens a modal dialog, and answers the dialog from inside its own
-    ' message loop: Answer gets the open dialog and closes it. Returns once the click is handled.
+    ' Clicks a button whose handler opens modal dialogs, and answers each from inside its own message
+    ' loop: Answer gets the open dialog and closes it. Returns once the click is handled.
     Private Sub ClickAndAnswer(button As String, answer As Action(Of Form))
         Dim waiter As New Timer With {.Interval = 100}
         AddHandler waiter.Tick, Sub()
-                                    Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o IsNot Window)
-                                    If dialog Is Nothing Then Return
-                                    waiter.Stop()
-                                    answer(dialog)
+                                    Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o IsNot Window AndAlso o.Visible)
+                                    If dialog IsNot Nothing Then answer(dialog)
                                 End Sub
         waiter.Start()
         CType(Box(button), Button).PerformClick()
         waiter.Stop()
     End Sub
 
-    ' Clicks a button that shows a message box, and returns the box's text once it is answered with
-    ' OK. Mono draws that text rather than showing it in a control, so it is read from the box.
-    Private Function Message(button As String) As String
+    ' Clicks Install, enters the password where it is asked for, and returns the text of the message
+    ' box once it is answered with OK. Mono draws that text rather than showing it in a control, so it
+    ' is read from the box.
+    Private Function Install(password As String) As String
         Dim text As String = Nothing
-        ClickAndAnswer(button, Sub(box)
-                                   text = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)
-                                   box.Controls.OfType(Of Button).Single().PerformClick()
-                               End Sub)
+        ClickAndAnswer("Button2", Sub(box)
+                                      Dim prompt = box.Controls.OfType(Of TextBox).SingleOrDefault()
+                                      If prompt Is Nothing Then
+                                          text = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)
+                                          box.Controls.OfType(Of Button).Single().PerformClick()
+                                      Else
+                                          prompt.Text = password
+                                          box.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                                      End If
+                                  End Sub)
         Return text
     End Function
 
@@ -141,17 +146,17 @@ Public Class Form1Tests
     Public Sub InstallWithoutSetupWritesTheConfigurationAndSaysSetupIsMissing()
         Dim folder = WorkingFolder("CBASE.ini")
         EnterInstanceID("type sales")
-        Assert.Equal("File not found ... " & folder & "\setup.exe", Message("Button2"))
+        Assert.Equal("File not found ... " & folder & "\setup.exe", Install("Pa55word!"))
         Dim directory = """" & Box("TxtInstDir").Text & """"
         Assert.Equal({"[OPTIONS]", "ACTION=""Install""", "FEATURES=SQLENGINE", "INSTANCENAME=""GARRERIOSALES""", "INSTANCEID=""GARRERIOSALES""",
-                      "INSTANCEDIR=" & directory, "INSTALLSHAREDDIR=" & directory, "SAPWD="".."""}, File.ReadAllLines(Path.Combine(folder, "ConfigurationFile.INI")))
+                      "INSTANCEDIR=" & directory, "INSTALLSHAREDDIR=" & directory, "SAPWD=""Pa55word!"""}, File.ReadAllLines(Path.Combine(folder, "ConfigurationFile.INI")))
         Assert.False(File.Exists(Path.Combine(folder, "install.bat")))
     End Sub
 
     <Fact>
     Public Sub InstallRunsSetupOnTheConfiguration()
         Dim folder = WorkingFolder("CBASE.ini", "setup.exe")
-        Assert.Equal("Success ..0", Message("Button2"))
+        Assert.Equal("Success ..0", Install("Pa55word!"))
         Assert.Equal({"""" & folder & "\setup.exe"" /ConfigurationFile=ConfigurationFile.ini"}, File.ReadAllLines(Path.Combine(folder, "install.bat")))
         ' The setup stand-in keeps the settings it read in Summary.txt.
         Assert.Equal(File.ReadAllLines(Path.Combine(folder, "ConfigurationFile.INI")).Skip(1), File.ReadAllLines(Path.Combine(folder, "Summary.txt")))
